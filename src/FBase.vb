@@ -21,8 +21,7 @@ Public Class FBase
         'Gestion del selecteur mediante flechas
         IndexActuel = -1                                        ' Vide le selecteur
 
-        ' The path is taken once at load; later edits to TBFichDatos change neither the file read
-        ' nor the file written.
+        ' Cargar and Registrar take the path from TBFichDatos again each time they are pressed.
         NombreYRutaFicheroDatos = TBFichDatos.Text
 
         '' Gestion del DGV
@@ -84,6 +83,7 @@ Public Class FBase
     Private Sub BCargarDatos_Click(sender As Object, e As EventArgs) Handles BCargarDatos.Click
         'Proteger de un error
         If TBFichDatos.Text = String.Empty Then Exit Sub
+        NombreYRutaFicheroDatos = TBFichDatos.Text
 
         '' Suprime eventuel lista
         BorrarDatos()
@@ -122,6 +122,7 @@ Public Class FBase
     Private Sub BRegistrarDatos_Click(sender As Object, e As EventArgs) Handles BRegistrarDatos.Click
         '' Verifica desde fichero configuracion
         If TBFichDatos.Text = String.Empty OrElse Lista Is Nothing Then Exit Sub
+        NombreYRutaFicheroDatos = TBFichDatos.Text
 
         ' Escritura del nombre de los campos
         Lista.AcceptChanges()
@@ -160,7 +161,11 @@ Public Class FBase
 
     Private Sub AfficheData()
         ' Leer datos para la DGV
+        ' Under Mono, sizing each column as it is bound throws (the new-row placeholder lacks its cell),
+        ' so the columns are sized once the whole table is bound.
+        DGVLista.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         DGVLista.DataSource = Lista
+        DGVLista.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
 
         ' TMP Hacer combo con datos de col 0
         CBCol0.DataSource = Lista
