@@ -56,10 +56,12 @@ Public Class FBase
     End Sub
 
     ''' <summary>
-    ''' Closing the window runs the same save prompt as the exit button.
+    ''' Closing the window runs the same save prompt as the exit button; BFin_Click returns only
+    ''' on Cancel, which keeps the window open.
     ''' </summary>
     Private Sub FBase_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         BFin_Click(Me, Nothing)
+        e.Cancel = True
     End Sub
 
     Private Sub BorrarDatos()

@@ -103,4 +103,89 @@ Public Class FBaseTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LecturaCircularMovesEveryControlAndWraps()
+        Using Ventana As New FBase
+            Ventana.Show()
+            Pulsar(Ventana, "BSiguiente")
+            Assert.Equal("", Ventana.Controls("TBCol2").Text)
+
+            Cargar(Ventana, Liste)
+            Pulsar(Ventana, "BAnterior")
+            Assert.Equal("C03", Ventana.Controls("CBCol0").Text)
+            Assert.Equal(2, CType(Ventana.Controls("LBCol1"), ListBox).SelectedIndex)
+            Assert.Equal("Valencia", Ventana.Controls("TBCol2").Text)
+            Assert.Equal(2, Grid(Ventana).CurrentCell.RowIndex)
+            Pulsar(Ventana, "BSiguiente")
+            Assert.Equal("Madrid", Ventana.Controls("TBCol2").Text)
+            Pulsar(Ventana, "BSiguiente")
+            Assert.Equal("Sevilla", Ventana.Controls("TBCol2").Text)
+            Pulsar(Ventana, "BUltimo")
+            Assert.Equal("Valencia", Ventana.Controls("TBCol2").Text)
+            Pulsar(Ventana, "BAnterior")
+            Assert.Equal("Sevilla", Ventana.Controls("TBCol2").Text)
+            Pulsar(Ventana, "BPrimero")
+            Assert.Equal("Madrid", Ventana.Controls("TBCol2").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CellClickShowsTheRowIndex()
+        Using Ventana As New FBase
+            Ventana.Show()
+            Cargar(Ventana, Liste)
+            Lanzar(Ventana, "OnCellClick", New DataGridViewCellEventArgs(1, 2))
+            Assert.Equal("2", Ventana.Controls("TBIndex").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickShowsTheCellValueButNotForAHeader()
+        Using Ventana As New FBase
+            Ventana.Show()
+            Cargar(Ventana, Liste)
+            Using Respuestas As New Contestador(DialogResult.OK)
+                Lanzar(Ventana, "OnCellMouseDoubleClick", New DataGridViewCellMouseEventArgs(2, 1, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+                ' Mono's grid reads the cell before it raises the event, so a header goes to the window's handler itself.
+                GetType(FBase).GetMethod("DGVLista_CellMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ventana, {Grid(Ventana), New DataGridViewCellMouseEventArgs(0, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
+                Assert.Equal({"Sevilla"}, Respuestas.Textos)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditOfTheFirstCellFindsARepeat()
+        Using Ventana As New FBase
+            Ventana.Show()
+            Cargar(Ventana, Liste)
+            Using Respuestas As New Contestador(DialogResult.OK)
+                For Each Celda In {Grid(Ventana)(0, 1), Grid(Ventana)(0, 0)}
+                    Grid(Ventana).CurrentCell = Celda
+                    Grid(Ventana).BeginEdit(True)
+                    Grid(Ventana).EditingControl.Text = "C03"
+                    Grid(Ventana).EndEdit()
+                Next
+                Assert.Equal({"Encontrar"}, Respuestas.Textos)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LeavingWithUnsavedChangesAndCancelStays()
+        Using Ventana As New FBase
+            Ventana.Show()
+            Cargar(Ventana, Liste)
+            Dim Tabla = CType(Grid(Ventana).DataSource, DataTable)
+            Tabla.Rows(0)("Ciudad") = "Toledo"
+            Using Respuestas As New Contestador(DialogResult.Cancel)
+                Pulsar(Ventana, "BFin")
+                Ventana.Close()
+                Assert.Equal(2, Respuestas.Textos.Count)
+                Assert.All(Respuestas.Textos, Sub(Texto) Assert.StartsWith("Modifcaciones no registardas", Texto))
+            End Using
+            Assert.True(Ventana.Visible)
+            Assert.NotNull(Tabla.GetChanges)
+        End Using
+    End Sub
+
 End Class
