@@ -1,7 +1,3 @@
-Imports System.Data
-Imports System.IO
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class FBaseTests
@@ -13,13 +9,12 @@ Public Class FBaseTests
     End Sub
 
     ' Writes Contenido to a new temporary file, types its path into the field and presses Cargar.
-    Private Shared Function Cargar(Ventana As FBase, Contenido As String) As String
+    Private Shared Sub Cargar(Ventana As FBase, Contenido As String)
         Dim Fichero = Path.GetTempFileName()
         File.WriteAllText(Fichero, Contenido)
         Ventana.Controls("TBFichDatos").Text = Fichero
         Pulsar(Ventana, "BCargarDatos")
-        Return Fichero
-    End Function
+    End Sub
 
     Private Shared Function Grid(Ventana As FBase) As DataGridView
         Return CType(Ventana.Controls("DGVLista"), DataGridView)
