@@ -91,29 +91,40 @@ Public Class FBase
         BorrarDatos()
 
         '' Entree-sortie
-        FichierALire = New StreamReader(NombreYRutaFicheroDatos, System.Text.Encoding.Default)
+        Try
+            FichierALire = New StreamReader(NombreYRutaFicheroDatos, System.Text.Encoding.Default)
 
-        ' Lecture del Reader para leer los datos
-        Lista = New DataTable
-        ' The first line holds the column names; each later line must have no more fields than it.
-        LineaTMP = FichierALire.ReadLine
-        DttTMP = LineaTMP.Split(SeparadorSplit)                               ' Lectura de los nombres de los campos
-
-        Dim col As Integer
-        For col = 0 To DttTMP.Count - 1
-            Lista.Columns.Add(DttTMP(col))
-        Next
-
-        ''' Lectura de los datos, linea x linea.
-        While FichierALire.Peek <> -1           ' Peek indica finde fichero
+            ' Lecture del Reader para leer los datos
+            Lista = New DataTable
+            ' The first line holds the column names; each later line must have no more fields than it.
             LineaTMP = FichierALire.ReadLine
-            DttTMP = (LineaTMP.Split(SeparadorSplit))
-            Lista.Rows.Add(DttTMP)              ' Metre a fil d'actu de la ListeTMP en LISTA
-        End While
+            DttTMP = LineaTMP.Split(SeparadorSplit)                               ' Lectura de los nombres de los campos
 
-        '' FIN
-        FichierALire.Close()
-        FichierALire.Dispose()
+            Dim col As Integer
+            For col = 0 To DttTMP.Count - 1
+                Lista.Columns.Add(DttTMP(col))
+            Next
+
+            ''' Lectura de los datos, linea x linea.
+            While FichierALire.Peek <> -1           ' Peek indica finde fichero
+                LineaTMP = FichierALire.ReadLine
+                DttTMP = (LineaTMP.Split(SeparadorSplit))
+                Lista.Rows.Add(DttTMP)              ' Metre a fil d'actu de la ListeTMP en LISTA
+            End While
+        Catch ex As Exception
+            ' A missing or empty file, or a line with more fields than the header, loads nothing: the
+            ' half-read list is dropped so that neither Registrar nor the exit prompt writes it over the file.
+            Lista = Nothing
+            MessageBox.Show(ex.Message)
+            Exit Sub
+        Finally
+            '' FIN
+            ' FichierALire is still Nothing when the first file to load could not be opened.
+            If FichierALire IsNot Nothing Then
+                FichierALire.Close()
+                FichierALire.Dispose()
+            End If
+        End Try
 
         'Cierra ciclos
         Lista.AcceptChanges()
@@ -127,31 +138,36 @@ Public Class FBase
         NombreYRutaFicheroDatos = TBFichDatos.Text
 
         ' Escritura del nombre de los campos
-        Lista.AcceptChanges()
         ' False overwrites the whole file.
         FichierAEcrire = New StreamWriter(NombreYRutaFicheroDatos, False, System.Text.Encoding.Default)
-        LineaTMP = ""
-        Dim col As Integer
-        For col = 0 To Lista.Columns.Count - 1
-            ' Fields are joined with ";" and no trailing separator, e.g. "A;B;C".
-            LineaTMP &= Lista.Columns(col).ColumnName & IIf(col < Lista.Columns.Count - 1, SeparadorSplit, "")
-        Next
-        FichierAEcrire.WriteLine(LineaTMP)
-
-        ' Escritura de los datos
-        Dim lin As Integer
-        ' Only table rows are written; the grid's placeholder row is not in Lista.
-        For lin = 0 To Lista.Rows.Count - 1
+        Try
             LineaTMP = ""
+            Dim col As Integer
             For col = 0 To Lista.Columns.Count - 1
-                LineaTMP &= Lista.Rows(lin).Item(col) & IIf(col < Lista.Columns.Count - 1, SeparadorSplit, "")
+                ' Fields are joined with ";" and no trailing separator, e.g. "A;B;C".
+                LineaTMP &= Lista.Columns(col).ColumnName & IIf(col < Lista.Columns.Count - 1, SeparadorSplit, "")
             Next
             FichierAEcrire.WriteLine(LineaTMP)
-        Next
 
-        '' FIN
-        FichierAEcrire.Close()
-        FichierAEcrire.Dispose()
+            ' Escritura de los datos
+            Dim lin As Integer
+            ' Only table rows are written; the grid's placeholder row is not in Lista, and deleted rows
+            ' stay in it until AcceptChanges below.
+            For lin = 0 To Lista.Rows.Count - 1
+                If Lista.Rows(lin).RowState = DataRowState.Deleted Then Continue For
+                LineaTMP = ""
+                For col = 0 To Lista.Columns.Count - 1
+                    LineaTMP &= Lista.Rows(lin).Item(col) & IIf(col < Lista.Columns.Count - 1, SeparadorSplit, "")
+                Next
+                FichierAEcrire.WriteLine(LineaTMP)
+            Next
+        Finally
+            '' FIN
+            FichierAEcrire.Close()
+            FichierAEcrire.Dispose()
+        End Try
+        ' The changes count as saved only once the file is written, so a failed save still raises the exit prompt.
+        Lista.AcceptChanges()
     End Sub
 
 
@@ -222,7 +238,7 @@ Public Class FBase
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         Dim Dato
         Dato = DGVLista(e.ColumnIndex, e.RowIndex).Value
-        MessageBox.Show(Dato)
+        MessageBox.Show(Convert.ToString(Dato))
     End Sub
 
     Private Sub DGVLista_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DGVLista.CellEndEdit
@@ -230,12 +246,12 @@ Public Class FBase
         ' Only an edit of the first cell triggers the search for the same value in column 0 of the
         ' other rows.
         If e.ColumnIndex = 0 And e.RowIndex = 0 Then
-            TMP = DGVLista(e.ColumnIndex, e.RowIndex).Value
+            TMP = Convert.ToString(DGVLista(e.ColumnIndex, e.RowIndex).Value)
 
             ' Starts at 1 to skip the edited row itself, and stops at Count - 2 because the last
             ' grid row is the empty new-row placeholder.
             For lin = 1 To DGVLista.Rows.Count - 2
-                If DGVLista.Item(0, lin).Value = TMP Then
+                If Convert.ToString(DGVLista.Item(0, lin).Value) = TMP Then
                     MessageBox.Show("Encontrar")
                     Exit For
                 End If
