@@ -42,7 +42,7 @@ Public Class FBase
             ' AcceptChanges, so only user edits raise the prompt.
             If Lista.GetChanges IsNot Nothing Then
                 Dim Question As DialogResult
-                Question = MessageBox.Show("Modifcaciones no registardas" & Chr(13) & "Registrar ahora ?", "Atencion", MessageBoxButtons.YesNoCancel)
+                Question = MessageBox.Show("Modifcaciones no registardas" & vbCr & "Registrar ahora ?", "Atencion", MessageBoxButtons.YesNoCancel)
                 If Question = Windows.Forms.DialogResult.Cancel Then
                     Exit Sub
                 ElseIf Question = Windows.Forms.DialogResult.Yes Then
