@@ -236,9 +236,7 @@ Public Class FBase
     Private Sub DGVLista_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DGVLista.CellMouseDoubleClick
         ' Header cells have index -1.
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
-        Dim Dato
-        Dato = DGVLista(e.ColumnIndex, e.RowIndex).Value
-        MessageBox.Show(Convert.ToString(Dato))
+        MessageBox.Show(Convert.ToString(DGVLista(e.ColumnIndex, e.RowIndex).Value))
     End Sub
 
     Private Sub DGVLista_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DGVLista.CellEndEdit
